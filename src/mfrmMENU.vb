@@ -63,7 +63,7 @@ Public Class mfrmMENU
     ''' </summary>
     Private intDispTagNO As Integer = 0                             '現在表示されているタグ№
     Private intDispTagBAK As Integer = 0                             '現在表示されているタグ№
-    Private strMenuIniFile As String = "INI\端末設定\Menu.ini"     '実行　メニューファイル名
+    Private strMenuIniFile As String = "INI/端末設定/Menu.ini"     '実行　メニューファイル名
     Private intExec_Level As Integer = 9
     Private intLoad_Level As Integer = 9
     Private intLoad_Menu As Integer = 0
@@ -162,9 +162,9 @@ Public Class mfrmMENU
 
     Private Sub frmMENU_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strLine As String
-        Dim memo1FileName As String = "IMAGE\NetMatelogo.gif"
-        Dim memo1FileName2 As String = "IMAGE\Memo1.txt"
-        Dim memo2FileName2 As String = "IMAGE\Memo2.txt"
+        Dim memo1FileName As String = "IMAGE/NetMatelogo.gif"
+        Dim memo1FileName2 As String = "IMAGE/Memo1.txt"
+        Dim memo2FileName2 As String = "IMAGE/Memo2.txt"
 
         gstrVER = "Ver " & Me.ProductVersion
         gstrAPL_PATH = Application.StartupPath
@@ -231,7 +231,7 @@ Public Class mfrmMENU
                 ' This must run before Shown reads the menu file and the last-run XML. Both paths
                 ' get the per-user folder prefix only when SYS_TYPE is 1.
                 XmlExecFile = mstrUSER_DIR & "\" & .gstrUSER_ID & "\" & XmlExecFile
-                strMenuIniFile = mstrUSER_DIR & "\" & .gstrUSER_ID & "\" & strMenuIniFile
+                strMenuIniFile = mstrUSER_DIR & "/" & .gstrUSER_ID & "/" & strMenuIniFile
             End If
         End With
         '<===20111216====
@@ -1160,7 +1160,7 @@ NEXT2:
         Dim fn As String
         Dim strLine As String
 
-        fn = "INI\端末設定\QuickStart.ini"
+        fn = "INI/端末設定/QuickStart.ini"
 
         If My.Computer.FileSystem.FileExists(fn) Then
             Using sr As New System.IO.StreamReader(fn, System.Text.Encoding.Default)
