@@ -4,6 +4,7 @@ Public Class frmX
     Inherits Form
 
     Public lblInfo As New Label With {.AutoSize = True, .Location = New Point(20, 20)}
+    Private WithEvents btnClose As New Button With {.Text = "閉じる", .Location = New Point(320, 45)}
 
     Public Sub New()
         subInfo_Set("起動引数: " & Command())
@@ -21,6 +22,11 @@ Public Class frmX
         Text = "X"
         ClientSize = New Size(420, 80)
         lblInfo.Text = strInfo
-        Controls.Add(lblInfo)
+        Controls.AddRange(New Control() {lblInfo, btnClose})
+        CancelButton = btnClose
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClose.Click
+        Close()
     End Sub
 End Class
