@@ -58,7 +58,6 @@ Namespace Global.clsCommDB
         Public mintSYSDATE As Integer               'yyyyMMdd
         Public mintSYSDATE_Time As Integer          'HHmmss
 
-
         Public Function pfc共通開始(ByVal strPGMID As String) As Boolean
             mstrPGMID = strPGMID
             If FncXML初期設定_READ() = False Then
