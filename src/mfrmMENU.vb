@@ -295,6 +295,7 @@ NEXT2:
         ' The menu file is read once here. Later operator changes rebuild the display from
         ' mReadData without rereading the file.
         Call subMenu_Ini_Read_Syori()       'メニュー格納ファイル読み込み処理
+        If IsDisposed Then Exit Sub         'メニュー定義ファイル無しで終了済み
         submReadData_To_mMenuData()
         subTreeView_Data_Set()
         blnFrontMenu = True                                     '前グループ表示　フラグセット
@@ -759,7 +760,6 @@ NEXT2:
     Private Sub subMenu_Ini_Read_Syori()
         Dim strReadFileName As String = strMenuIniFile
 
-        Dim cReader As New System.IO.StreamReader(strReadFileName, System.Text.Encoding.Default)
         Dim strLine As String
         Dim i As Integer = 0
         Dim strWk() As String
@@ -770,6 +770,7 @@ NEXT2:
         ' (empty gives 0), 6 exec level, 7 read level. Lines starting with "#" are skipped. Fields
         ' beyond 7 are ignored.
         If My.Computer.FileSystem.FileExists(strReadFileName) Then
+            Dim cReader As New System.IO.StreamReader(strReadFileName, System.Text.Encoding.Default)
             Do While cReader.Peek() <> -1
                 strLine = cReader.ReadLine()
 

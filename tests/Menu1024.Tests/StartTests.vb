@@ -91,6 +91,16 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Missing_menu_file_says_so_and_closes_the_menu()
+        Using run As New MenuRun
+            File.Delete("INI/端末設定/Menu.ini")
+            run.Start()
+            Assert.Equal({"ＭＥＮＵ定義ファイルが存在しません。実行をキャンセルします。"}, run.Dialogs)
+            Assert.True(run.Menu.IsDisposed)
+        End Using
+    End Sub
+
     Private Shared Function LogName(ByVal intDaysAgo As Integer) As String
         Return "LOG/" & Format(Today.AddDays(-intDaysAgo), "yyyyMMdd") & "_MATE.LOG"
     End Function
