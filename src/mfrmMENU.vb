@@ -723,9 +723,10 @@ NEXT2:
             Call subMenu_Item_Exec(intMenuNO)       '実行メニュー　処理呼び出し
         End If
         ' subMenu_Item_Exec reads the item from intDispTagNO, so that field is borrowed for the
-        ' tree selection and then set back. Otherwise the buttons would point at the tree's group
-        ' while showing the old one.
+        ' tree selection and then set back. A form's return has already redrawn the buttons for
+        ' the borrowed group, so they are redrawn for the restored one.
         intDispTagNO = intDispTagBAK                '画面表示メモリーを元に戻す・・・・画面更新の為
+        Call subMenu_TagItem_Disp(intDispTagNO)
         NnsTextBox1.Focus()
 
     End Sub
@@ -1351,6 +1352,7 @@ NEXT2:
         ExecMenuFileRead()
         TreeView1.Visible = False
         blntreeView = False
+        btnTree.Text = "メニューツリー表示(Ctrl)"
 
     End Sub
 

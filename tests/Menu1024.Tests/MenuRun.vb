@@ -151,7 +151,9 @@ Public Class MenuRun
     End Sub
 
     Public Function LastRun() As XElement
-        Return XDocument.Load(New StreamReader("INI/ExecMenu.xml", System.Text.Encoding.GetEncoding("Shift_JIS"))).Root
+        Using sr As New StreamReader("INI/ExecMenu.xml", System.Text.Encoding.GetEncoding("Shift_JIS"))
+            Return XDocument.Load(sr).Root
+        End Using
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -54,13 +54,19 @@ Public Class RunTests
     Public Sub Tree_item_runs_from_its_own_group_and_the_buttons_keep_theirs()
         Using run As New MenuRun
             run.Start()
+            run.Key(Keys.F3)
             run.Key(Keys.ControlKey)
             Dim tvw As TreeView = run.Ctl(Of TreeView)("TreeView1")
             tvw.SelectedNode = tvw.Nodes(3).Nodes(1)
             run.Pump()
             Assert.Equal({X_FORM & "売上返品"}, run.Dialogs)
             Assert.False(tvw.Visible)
+            Assert.Equal("メニューツリー表示(Ctrl)", run.Ctl(Of Button)("btnTree").Text)
             Assert.Equal("売上返品", run.LastRun.Element("XmlExecMenu").Value)
+            ' The buttons show and run group 3, the one shown before the tree was used.
+            Assert.Equal({"(01) 売上分析", ""}, {run.Items(0), run.Items(16)})
+            run.Click("btnItem01")
+            Assert.Equal(X_FORM & "売上分析", run.Dialogs.Last())
         End Using
     End Sub
 
