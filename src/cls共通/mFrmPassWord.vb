@@ -25,6 +25,7 @@ Namespace Global.cls共通
         Public Shadows Function ShowDialog() As DialogResult
             mintPassWord = 0
             txtPassWord.Text = ""
+            ActiveControl = txtPassWord
             Return MyBase.ShowDialog()
         End Function
 

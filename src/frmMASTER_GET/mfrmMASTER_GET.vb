@@ -57,6 +57,7 @@ Namespace Global.frmMASTER_GET
             If lvwMaster.Items.Count > 0 Then
                 lvwMaster.Items(0).Selected = True
             End If
+            ActiveControl = lvwMaster
             Return MyBase.ShowDialog()
         End Function
 

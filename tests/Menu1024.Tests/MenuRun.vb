@@ -84,9 +84,17 @@ Public Class MenuRun
                End Sub
     End Function
 
+    Private Shared mKeys As Process
+
+    ''' <summary>An answer that points at the dialog and presses these keys on it with xdotool ("9 9 Return"), as a user
+    ''' would. The dialog is left to the keys until a second after the last.</summary>
+    Public Shared Function Keyboard(ByVal strKeys As String) As Action(Of Form)
+        Return Sub(dlg As Form) mKeys = Process.Start(New ProcessStartInfo("xdotool", "mousemove --window " & dlg.Handle.ToInt64() & " 5 5 sleep 0.3 key --delay 100 " & strKeys) With {.UseShellExecute = False})
+    End Function
+
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
         Dim dlg As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-        If dlg Is Nothing Then
+        If dlg Is Nothing OrElse mKeys IsNot Nothing AndAlso Not (mKeys.HasExited AndAlso Now > mKeys.ExitTime.AddSeconds(1)) Then
             Exit Sub
         End If
         mTimer.Stop()

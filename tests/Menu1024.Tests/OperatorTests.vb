@@ -46,6 +46,21 @@ Public Class OperatorTests
     End Sub
 
     <Fact>
+    Public Sub Search_and_password_dialogs_take_the_keys_each_time_they_open()
+        Using run As New MenuRun
+            run.Start()
+            run.Answer(MenuRun.Keyboard("Down Return"))
+            run.Answer(MenuRun.Keyboard("9 9 9 9 Return"))
+            run.Key(Keys.Home)
+            Assert.Equal("パスワードが違います。担当者入力できません", run.Dialogs.Last())
+            run.Answer(MenuRun.Keyboard("Down Return"))
+            run.Answer(MenuRun.Keyboard("1 2 3 4 Return"))
+            run.Key(Keys.Home)
+            Assert.Equal({"2", "佐藤　花子"}, run.Head.Skip(8))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Forced_operator_mode_asks_at_start_again_after_a_wrong_password()
         Using run As New MenuRun
             run.Setting("Xml担当初期化", "1")
