@@ -75,7 +75,7 @@ Public Class mfrmMENU
     Private binFrontOnry As Boolean = True
     '前後グループタグを持たない場合にTRUE
 
-    Private XmlExecFile As String = "INI\ExecMenu.xml"   'メニュー最終実行 確認用XMLファイル名
+    Private XmlExecFile As String = "INI/ExecMenu.xml"   'メニュー最終実行 確認用XMLファイル名
     Private Shift_JIS As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
 
     Private cls As New XmlData
@@ -230,7 +230,7 @@ Public Class mfrmMENU
             If .gintSYS_TYPE = 1 Then
                 ' This must run before Shown reads the menu file and the last-run XML. Both paths
                 ' get the per-user folder prefix only when SYS_TYPE is 1.
-                XmlExecFile = mstrUSER_DIR & "\" & .gstrUSER_ID & "\" & XmlExecFile
+                XmlExecFile = mstrUSER_DIR & "/" & .gstrUSER_ID & "/" & XmlExecFile
                 strMenuIniFile = mstrUSER_DIR & "/" & .gstrUSER_ID & "/" & strMenuIniFile
             End If
         End With
@@ -1027,6 +1027,8 @@ NEXT2:
     End Sub
 
     Private Sub ExecMenuFileRead()
+        ' Before the first run there is no file yet: ExecMenuFileWrite makes it.
+        If Not My.Computer.FileSystem.FileExists(XmlExecFile) Then Exit Sub
         Dim sr As New System.IO.StreamReader(XmlExecFile, Shift_JIS)
         With Me
             .cls = serializer.Deserialize(sr)

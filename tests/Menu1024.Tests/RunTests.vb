@@ -7,6 +7,8 @@ Public Class RunTests
     <Fact>
     Public Sub Item_button_opens_the_form_with_the_menus_settings_and_records_the_run()
         Using run As New MenuRun
+            ' A first run: no record is there yet, and the run makes it.
+            File.Delete("INI/ExecMenu.xml")
             run.Start()
             run.Click("btnItem01")
             Assert.Equal({X_FORM}, run.Dialogs)
