@@ -768,15 +768,15 @@ NEXT2:
         intMaxFile_Item = 0
 
         ' Field layout per line: 0 menu number, 1 group, 2 item, 3 name, 4 exec string, 5 password
-        ' (empty gives 0), 6 exec level, 7 read level. Lines starting with "#" are skipped. Fields
-        ' beyond 7 are ignored.
+        ' (empty gives 0), 6 exec level, 7 read level. Blank lines and lines starting with "#" are
+        ' skipped. Fields beyond 7 are ignored.
         If My.Computer.FileSystem.FileExists(strReadFileName) Then
             Dim cReader As New System.IO.StreamReader(strReadFileName, System.Text.Encoding.Default)
             Do While cReader.Peek() <> -1
                 strLine = cReader.ReadLine()
 
                 strWk = Split(strLine, ",")
-                If Mid$(strWk(0), 1, 1) = "#" Then      'コメント行
+                If strLine.Trim = "" OrElse Mid$(strWk(0), 1, 1) = "#" Then      '空行・コメント行
                 Else
                     If CInt(strWk(0)) <> gintIniメニュー番号 Then
                         '指定されたメニュー番号以外は何もしない
@@ -889,9 +889,9 @@ NEXT2:
 
             End If
         Next
-        ' The exec field of the first loaded row gives the log retention in days. Empty means 365,
-        ' and text Val cannot read gives 0.
-        If mReadData(0).srtExEC.Trim = Nothing Then
+        ' The exec field of the first loaded row gives the log retention in days. No row, or an
+        ' empty or missing field, means 365, and text Val cannot read gives 0.
+        If intMaxFile_Item = 0 OrElse Trim(mReadData(0).srtExEC) = Nothing Then
             gintLogDelete = 365
         Else
             gintLogDelete = Val(mReadData(0).srtExEC.Trim)

@@ -101,6 +101,29 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Menu_file_with_a_blank_line_no_row_for_the_menu_number_or_a_short_first_row_still_opens()
+        Using run As New MenuRun
+            File.AppendAllText("INI/端末設定/Menu.ini", vbLf)
+            run.Start()
+            Assert.Equal("F1 メンテナンス", run.Tabs(0))
+        End Using
+        Using run As New MenuRun
+            run.Setting("Xmlメニュー番号", "5")
+            run.Start()
+            Assert.Equal("", run.Tabs(0))
+        End Using
+        ' A first row without its exec field keeps the logs for 365 days.
+        Using run As New MenuRun
+            File.WriteAllText("INI/端末設定/Menu.ini", File.ReadAllText("INI/端末設定/Menu.ini").Replace("サンプル商事株式会社,30,0,0,9", "サンプル商事株式会社"))
+            File.WriteAllText(LogName(40), "")
+            File.WriteAllText(LogName(400), "")
+            run.Start()
+            Assert.True(File.Exists(LogName(40)))
+            Assert.False(File.Exists(LogName(400)))
+        End Using
+    End Sub
+
     Private Shared Function LogName(ByVal intDaysAgo As Integer) As String
         Return "LOG/" & Format(Today.AddDays(-intDaysAgo), "yyyyMMdd") & "_MATE.LOG"
     End Function
