@@ -1329,10 +1329,11 @@ NEXT2:
                             Next
                         End If
                         cl.StartInfo.FileName = strwk(0)        '実行ファイル　取り出し
-                        cl.Start()
-                        ' Exited is raised only with EnableRaisingEvents set.
+                        ' Exited is raised only with EnableRaisingEvents set. Both are set before the
+                        ' start, so a program that ends at once still brings the menu back.
                         cl.EnableRaisingEvents = True
                         AddHandler cl.Exited, AddressOf Proc_Exit
+                        cl.Start()
                         gstrExecFile = strExecFile
                         gstrExecName = strExecName
                         gintBacktagNo = intTAG
