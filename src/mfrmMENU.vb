@@ -1307,7 +1307,7 @@ NEXT2:
                         Me.TopMost = False
                         ' Shell does not wait, so the last-run record is written at launch, not at
                         ' exit.
-                        intWk2 = Shell(strExecFile, AppWinStyle.NormalFocus, False)
+                        intWk2 = Shell(Trim(strExecArg & " " & strIF), AppWinStyle.NormalFocus, False)
                         ExecMenuFileWrite(strExecName, strExecFile, "正常実行")
                     Else
 
@@ -1320,8 +1320,8 @@ NEXT2:
                         mdgtReShow = New ReShowDelegate(AddressOf ReShowMe)
 
                         ' Everything after the first token is rejoined with single spaces. This
-                        ' reproduces the text after the first space as the argument string.
-                        strwk = Split(strExecFile.Trim, " ")      '実行ファイル設定メモリー分離
+                        ' reproduces the argument string, less the "/EXE" that CheckConstructor took out.
+                        strwk = Split(Trim(strExecArg & " " & strIF), " ")      '実行ファイル設定メモリー分離
                         If strwk.Length > 1 Then      '画面展開方法(引数)　取り出し
                             cl.StartInfo.Arguments = strwk(1)
                             For I = 2 To strwk.Length - 1
@@ -1430,10 +1430,10 @@ NEXT2:
     Private Function CheckConstructor(ByVal type As Type, ByRef strArg As String) As Integer
         CheckConstructor = 0
 
-        ' "/EXE" in the arguments forces a process launch. strArg is ByRef, so the caller's
-        ' argument loses that text.
+        ' "/EXE" in the arguments, upper or lower case, forces a process launch. strArg is ByRef, so
+        ' the caller's argument loses that text.
         If -1 < strArg.ToUpper.IndexOf("/EXE") Then
-            strArg = Replace(strArg, "/EXE", "")
+            strArg = Replace(strArg, "/EXE", "", , , CompareMethod.Text)
             Return 0
         End If
 

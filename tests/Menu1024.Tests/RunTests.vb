@@ -104,9 +104,9 @@ Public Class RunTests
         End Using
     End Sub
 
-    ''' <summary>The running X.exe that was started with /EXE.</summary>
+    ''' <summary>The running X.exe that item 3 (X.exe /EXE) started: the menu hands it no argument.</summary>
     Private Shared Function ChildProcess() As Process
-        Return Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("X.exe" & vbNullChar & "/EXE"))
+        Return Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").EndsWith("X.exe" & vbNullChar))
     End Function
 
     <Fact>
