@@ -251,6 +251,7 @@ Public Class mfrmMENU
                 If System.IO.File.Exists(memo1FileName2) Then
                     Dim sr As New System.IO.StreamReader(memo1FileName2, System.Text.Encoding.Default)
                     strLine = sr.ReadLine()
+                    sr.Close()
                     ' An empty file or an empty first line leaves the memo label hidden. Only the
                     ' first line is ever shown.
                     If strLine = Nothing Then
@@ -263,6 +264,7 @@ NEXT1:
                 If System.IO.File.Exists(memo2FileName2) Then
                     Dim sr As New System.IO.StreamReader(memo2FileName2, System.Text.Encoding.Default)
                     strLine = sr.ReadLine()
+                    sr.Close()
                     If strLine = Nothing Then
                         GoTo NEXT2
                     End If
