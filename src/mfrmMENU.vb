@@ -1391,10 +1391,10 @@ NEXT2:
         CntHeadPanelMenu.mcntHP_Disp()                                         '店コード等表示
         submReadData_To_mMenuData()
         subTreeView_Data_Set()
-        blnFrontMenu = True                                         '前グループ表示　フラグセット
+        ' The page shown at the launch stays, so a back-page group comes back under its own tabs.
         Call subMenu_Tag_Text_Set(blnFrontMenu)                     'タグボタン表示　前処理文字表示
-        ' subMenu_Tag_Text_Set has just moved to the first group, so the group saved before the
-        ' launch is put back.
+        ' subMenu_Tag_Text_Set has just moved to the page's first group, so the group saved before
+        ' the launch is put back.
         intDispTagNO = gintBacktagNo
         Call subMenu_TagItem_Disp(intDispTagNO)
 
