@@ -929,6 +929,9 @@ NEXT2:
     Private Sub subTagBtnMouseIN(ByVal sender As Object, ByVal e As EventArgs)
         Dim intTagNO As Integer
         intTagNO = CType(sender, Button).Tag       'タグ　Ｎｏ
+        If blnFrontMenu = False Then
+            intTagNO = intTagNO + 12                '後グループ
+        End If
 
         If mMenu_Data(intTagNO, 0).blnMenu_Flag = True Then
             CType(sender, Button).BackColor = System.Drawing.Color.LightBlue
@@ -939,6 +942,9 @@ NEXT2:
         Dim intTagNO As Integer
         Dim intDispNO As Integer = 0
         intTagNO = CType(sender, Button).Tag       'タグ　Ｎｏ
+        If blnFrontMenu = False Then
+            intTagNO = intTagNO + 12                '後グループ
+        End If
 
         If mMenu_Data(intTagNO, 0).blnMenu_Flag = True Then
             intDispNO = intDispTagNO
