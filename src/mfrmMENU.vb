@@ -162,9 +162,9 @@ Public Class mfrmMENU
 
     Private Sub frmMENU_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strLine As String
-        Dim memo1FileName As String = "IMAGE/NetMatelogo.gif"
-        Dim memo1FileName2 As String = "IMAGE/Memo1.txt"
-        Dim memo2FileName2 As String = "IMAGE/Memo2.txt"
+        Dim logoFileName As String = "IMAGE/NetMatelogo.gif"
+        Dim memo1FileName As String = "IMAGE/Memo1.txt"
+        Dim memo2FileName As String = "IMAGE/Memo2.txt"
 
         gstrVER = "Ver " & Me.ProductVersion
         gstrAPL_PATH = Application.StartupPath
@@ -239,17 +239,17 @@ Public Class mfrmMENU
         With gobjCommDB
             If .gintSYS_TYPE = 1 Then
                 Me.BackColor = Color.Lavender
-                If System.IO.File.Exists(memo1FileName) Then
+                If System.IO.File.Exists(logoFileName) Then
                     CntHeadPanelMenu.PBx1.Visible = True
                     ' Image.FromStream needs its stream to stay open for the life of the image.
                     ' That is why the stream is not closed here.
-                    Dim fs As New System.IO.FileStream(memo1FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fs As New System.IO.FileStream(logoFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     CntHeadPanelMenu.PBx1.Image = System.Drawing.Image.FromStream(fs)
                     fs = Nothing
                 End If
 
-                If System.IO.File.Exists(memo1FileName2) Then
-                    Dim sr As New System.IO.StreamReader(memo1FileName2, System.Text.Encoding.Default)
+                If System.IO.File.Exists(memo1FileName) Then
+                    Dim sr As New System.IO.StreamReader(memo1FileName, System.Text.Encoding.Default)
                     strLine = sr.ReadLine()
                     sr.Close()
                     ' An empty file or an empty first line leaves the memo label hidden. Only the
@@ -261,8 +261,8 @@ Public Class mfrmMENU
                     Me.Memo1.Text = strLine
                 End If
 NEXT1:
-                If System.IO.File.Exists(memo2FileName2) Then
-                    Dim sr As New System.IO.StreamReader(memo2FileName2, System.Text.Encoding.Default)
+                If System.IO.File.Exists(memo2FileName) Then
+                    Dim sr As New System.IO.StreamReader(memo2FileName, System.Text.Encoding.Default)
                     strLine = sr.ReadLine()
                     sr.Close()
                     If strLine = Nothing Then
