@@ -756,7 +756,7 @@ NEXT2:
         Return gobjPassWord.mintPassWord
     End Function
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnEnd.Click
+    Private Sub btnEnd_Click(sender As Object, e As EventArgs) Handles btnEnd.Click
         Me.Close()
     End Sub
 
@@ -1163,7 +1163,7 @@ NEXT2:
         Me.Visible = False
     End Sub
 
-    Private Sub CntHeadPanel1_Load(sender As Object, e As EventArgs) Handles CntHeadPanelMenu.Load
+    Private Sub CntHeadPanelMenu_Load(sender As Object, e As EventArgs) Handles CntHeadPanelMenu.Load
 
     End Sub
 
