@@ -32,16 +32,16 @@ Public Class mfrmMENU
     ''' page). The second is the item 1..24, and item 0 holds the group's own header name and flag.
     ''' </summary>
     Private mMenu_Data(24, 24) As mMenu_type   '構造体配列
-    Private Structure mFile_tye                           'メニューファイル1作業データ
+    Private Structure mFile_type                          'メニューファイル1作業データ
         Dim intMenuNo As Integer
         Dim intTagNo As Integer
         Dim intItemNO As Integer
         Dim strName As String
-        Dim srtExEC As String
+        Dim strExEC As String
         Dim intPass As Integer
         Dim intExEcLevel As Integer
         Dim intReadLevel As Integer
-        Dim strdammy As String
+        Dim strDummy As String
     End Structure
 
     Private Structure mMenu_type                          '表示メニューデータ
@@ -52,7 +52,7 @@ Public Class mfrmMENU
         Dim intMenu_Level As Integer
     End Structure
 
-    Private mReadData() As mFile_tye                               'ファイル読み込み　構造体
+    Private mReadData() As mFile_type                              'ファイル読み込み　構造体
     Private intMaxFile_Item As Integer = 0                        'ファイル読み込み数
 
     Private blnFrontMenu As Boolean = True                          '前グループ表示　フラグ　True:前　False:後ろ
@@ -72,7 +72,7 @@ Public Class mfrmMENU
     ''' Starts True and only turns False when a visible item is found in a group above 12. It
     ''' decides whether Shift can switch pages.
     ''' </summary>
-    Private binFrontOnry As Boolean = True
+    Private blnFrontOnly As Boolean = True
     '前後グループタグを持たない場合にTRUE
 
     Private XmlExecFile As String = "INI/ExecMenu.xml"   'メニュー最終実行 確認用XMLファイル名
@@ -128,14 +128,14 @@ Public Class mfrmMENU
         If e.KeyCode = Keys.ShiftKey Then
             ' Shift only moves to the back page when one exists. Otherwise it always returns to
             ' the front page.
-            If blnFrontMenu = True And binFrontOnry = False Then
+            If blnFrontMenu = True And blnFrontOnly = False Then
                 subMenu_Tag_Text_Set(False)
                 blnFrontMenu = False
                 lblTagMsg.Text = "前グループ(Shift)"
             Else
                 subMenu_Tag_Text_Set(True)
                 blnFrontMenu = True
-                If binFrontOnry = False Then
+                If blnFrontOnly = False Then
                     lblTagMsg.Text = "次グループ(Shift)"
                 End If
             End If
@@ -156,7 +156,7 @@ Public Class mfrmMENU
         ElseIf e.KeyCode = Keys.End Then
             Me.Close()
         ElseIf e.KeyCode = Keys.Home Then
-            subTanto_Cange()
+            subTanto_Change()
         End If
     End Sub
 
@@ -305,7 +305,7 @@ NEXT2:
         Dim AUTO_STATE As Integer = 0 '0:State=Nothing 1:実行中 9:処理済
         CntHeadPanelMenu.mcntHP_Disp()
 
-        If binFrontOnry = False Then
+        If blnFrontOnly = False Then
             lblTagMsg.Text = "次グループ(Shift)"
         End If
 
@@ -322,10 +322,10 @@ NEXT2:
         mQuickStartList.Add("SK0501.EXE")
         mQuickStartList.Add("SK0703.EXE")
 
-        ' In forced-operator mode the operator must be chosen at start. subTanto_Cange closes the
+        ' In forced-operator mode the operator must be chosen at start. subTanto_Change closes the
         ' menu if none is given.
         If gintIni担当初期化 = 1 Then
-            subTanto_Cange()
+            subTanto_Change()
         End If
 
     End Sub
@@ -373,13 +373,13 @@ NEXT2:
         For I = 1 To 12
             AddHandler cntbtnTagArray(I).Click, AddressOf subTabButton_click
             AddHandler cntbtnTagArray(I).MouseEnter, AddressOf subTagBtnMouseIN
-            AddHandler cntbtnTagArray(I).MouseLeave, AddressOf sunTagBtnMouseOut
+            AddHandler cntbtnTagArray(I).MouseLeave, AddressOf subTagBtnMouseOut
         Next
 
         For I = 1 To 24
             AddHandler cntbtnItemArray(I).Click, AddressOf subItemButton_click
             AddHandler cntbtnItemArray(I).MouseEnter, AddressOf subItembtnMouseIN
-            AddHandler cntbtnItemArray(I).MouseLeave, AddressOf sunItemBtnMouseOut
+            AddHandler cntbtnItemArray(I).MouseLeave, AddressOf subItemBtnMouseOut
         Next
 
     End Sub
@@ -409,7 +409,7 @@ NEXT2:
     ''' Fills fixed sample entries in the same layout as the file: item 0 is the group header and
     ''' 1..24 are items.
     ''' </summary>
-    Private Sub subMenu_Dammy_Data_set()
+    Private Sub subMenu_Dummy_Data_set()
         mMenu_Data(1, 0).blnMenu_Flag = True                  '1OK
         mMenu_Data(1, 0).strMenu_Name = "メンテナンス"
         mMenu_Data(1, 0).strMenu_Exec = ""
@@ -799,7 +799,7 @@ NEXT2:
                                     Case 3
                                         .strName = strWk(i)
                                     Case 4
-                                        .srtExEC = strWk(i)
+                                        .strExEC = strWk(i)
                                     Case 5
                                         If strWk(i) = Nothing Then
                                             .intPass = 0
@@ -879,12 +879,12 @@ NEXT2:
                     If intReadLevel >= gintIni端末Level And intReadLevel >= gintIni担当Level Then
                         .blnMenu_Flag = True
                         .strMenu_Name = mReadData(I).strName.TrimEnd
-                        .strMenu_Exec = mReadData(I).srtExEC
+                        .strMenu_Exec = mReadData(I).strExEC
                         .intMenu_Pass = mReadData(I).intPass
                         .intMenu_Level = gobjPassWord.mintPassWord
                         ' Any visible item in a group above 12 makes the back page available.
                         If intTagNO > 12 Then
-                            binFrontOnry = False
+                            blnFrontOnly = False
                         End If
                     End If
                 End With
@@ -893,10 +893,10 @@ NEXT2:
         Next
         ' The exec field of the first loaded row gives the log retention in days. No row, or an
         ' empty or missing field, means 365, and text Val cannot read gives 0.
-        If intMaxFile_Item = 0 OrElse Trim(mReadData(0).srtExEC) = Nothing Then
+        If intMaxFile_Item = 0 OrElse Trim(mReadData(0).strExEC) = Nothing Then
             gintLogDelete = 365
         Else
-            gintLogDelete = Val(mReadData(0).srtExEC.Trim)
+            gintLogDelete = Val(mReadData(0).strExEC.Trim)
         End If
         SubLogdelete_syori()
 
@@ -938,7 +938,7 @@ NEXT2:
         End If
         Exit Sub
     End Sub
-    Private Sub sunTagBtnMouseOut(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub subTagBtnMouseOut(ByVal sender As Object, ByVal e As EventArgs)
         Dim intTagNO As Integer
         Dim intDispNO As Integer = 0
         intTagNO = CType(sender, Button).Tag       'タグ　Ｎｏ
@@ -978,7 +978,7 @@ NEXT2:
 
         Exit Sub
     End Sub
-    Private Sub sunItemBtnMouseOut(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub subItemBtnMouseOut(ByVal sender As Object, ByVal e As EventArgs)
         Dim intTagNO As Integer
         Dim intItemNO As Integer
         intTagNO = intDispTagNO                 'タグ　Ｎｏ
@@ -1083,7 +1083,7 @@ NEXT2:
 
     End Sub
 
-    Private Sub subTanto_Cange()
+    Private Sub subTanto_Change()
         With gFrmMs_Get
             '# 20130105--><
             .mblnInCond1_Flag = False          '抽出条件　区分　入力チェック＆セット
@@ -1130,7 +1130,7 @@ NEXT2:
                     ' A wrong password in forced-operator mode with no operator set prompts again,
                     ' and repeats until one succeeds or is cancelled.
                     If gintIni担当初期化 = 1 And CInt(CntHeadPanelMenu.mcntHP_NAME(8)) = 0 Then
-                        Call subTanto_Cange()
+                        Call subTanto_Change()
                     End If
                 End If
             End If
