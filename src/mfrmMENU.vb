@@ -302,7 +302,6 @@ NEXT2:
         subTreeView_Data_Set()
         blnFrontMenu = True                                     '前グループ表示　フラグセット
         Call subMenu_Tag_Text_Set(blnFrontMenu)                 'タグボタン表示　前処理文字表示
-        Dim AUTO_STATE As Integer = 0 '0:State=Nothing 1:実行中 9:処理済
         CntHeadPanelMenu.mcntHP_Disp()
 
         If blnFrontOnly = False Then
@@ -701,8 +700,6 @@ NEXT2:
     End Sub
 
     Private Sub subItemButton_click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim intTag As Integer = 0
-
         Call subMenu_Item_Exec(CType(sender, Button).Tag)
         NnsTextBox1.Focus()
 
@@ -713,7 +710,6 @@ NEXT2:
         'ツリービュー選択済みノード
         Dim intTag As Integer = 0
         Dim intMenuNO As Integer = 0
-        Dim intI As Integer = 0
 
         intTag = TreeView1.SelectedNode.Tag
         intDispTagBAK = intDispTagNO
@@ -828,15 +824,11 @@ NEXT2:
 
     Private Sub submReadData_To_mMenuData()
         Dim I As Integer = 0
-        Dim intMaxTag As Integer = 0
-        Dim intMenuNO As Integer = 0
         Dim intTagNO As Integer = 0
         Dim intItemNO As Integer = 0
         Dim intReadLevel As Integer = 0
 
-        intMaxTag = intMaxFile_Item - 1
-        For I = 0 To intMaxTag
-            intMenuNO = mReadData(I).intMenuNo
+        For I = 0 To intMaxFile_Item - 1
             intTagNO = mReadData(I).intTagNo
             intItemNO = mReadData(I).intItemNO
             intReadLevel = mReadData(I).intReadLevel
@@ -1203,8 +1195,6 @@ NEXT2:
 
         Dim cl As New Process
         Dim strwk() As String
-        Dim intWk As Integer = 0
-        Dim intWk2 As Integer
         Dim I As Integer
 
         Dim strExecFile As String = ""
@@ -1214,8 +1204,6 @@ NEXT2:
         Dim intPass As Integer = 0
         Dim intTAG As Integer = 0
         Dim intIndex As Integer
-
-        Dim blnCon As Boolean = False
 
         '実行ファイル名称のセット
         strExecFile = mMenu_Data(intDispTagNO, intI).strMenu_Exec.Trim
@@ -1315,7 +1303,7 @@ NEXT2:
                         Me.TopMost = False
                         ' Shell does not wait, so the last-run record is written at launch, not at
                         ' exit.
-                        intWk2 = Shell(Trim(strExecArg & " " & strIF), AppWinStyle.NormalFocus, False)
+                        Shell(Trim(strExecArg & " " & strIF), AppWinStyle.NormalFocus, False)
                         ExecMenuFileWrite(strExecName, strExecFile, "正常実行")
                     Else
 
@@ -1465,8 +1453,7 @@ NEXT2:
         Dim fi As System.IO.FileInfo
         Dim intAdd As Integer
         Dim strF As String
-        Dim dtm As Date = Today
-        Dim dtmBefore As Date = dtm.AddYears(-1)
+        Dim dtmBefore As Date = Today.AddYears(-1)
 
         ' The cutoff is one year back from today as a yyyyMMdd number.
         intAdd = dtmBefore.ToString("yyyyMMdd")
