@@ -621,26 +621,26 @@ NEXT2:
 
     Private Sub subMenu_TagItem_Disp(ByVal intTag As Integer)
         Dim I As Integer = 0
-        Dim intMenuNO As Integer = 0
-        Dim intMenuNO2 As Integer = 0
-        intMenuNO = intTag
+        Dim intDispNO As Integer = 0
+        Dim intTagNO As Integer = 0
+        intDispNO = intTag
         ' This turns an absolute group 13..24 into its button position 1..12.
         If intTag > 12 Then
-            intMenuNO = intTag - 12                     '後グループ　指定あり？
+            intDispNO = intTag - 12                     '後グループ　指定あり？
         End If
         '==タグボタン　選択状態に変更（または　全てを未選択状態に戻す===================
         For I = 1 To 12
-            intMenuNO2 = I
+            intTagNO = I
             If blnFrontMenu = False Then
-                intMenuNO2 = intMenuNO2 + 12
+                intTagNO = intTagNO + 12
             End If
             With cntbtnTagArray(I)
-                If I = intMenuNO Then
+                If I = intDispNO Then
                     .BackColor = Color.Silver
                     .ForeColor = Color.Red
                     .Focus()
                 Else
-                    If mMenu_Data(intMenuNO2, 0).blnMenu_Flag = True Then
+                    If mMenu_Data(intTagNO, 0).blnMenu_Flag = True Then
                         .BackColor = Color.DarkGray
                         .ForeColor = Color.Black
                     Else
@@ -651,7 +651,7 @@ NEXT2:
             End With
         Next
 
-        cntbtnTagArray(intMenuNO).Focus()
+        cntbtnTagArray(intDispNO).Focus()
 
         For I = 1 To 24
             With cntbtnItemArray(I)
@@ -1198,7 +1198,7 @@ NEXT2:
         Dim I As Integer
 
         Dim strExecFile As String = ""
-        Dim strExecArg As String = ""
+        Dim strExecPath As String = ""
         Dim strIF As String
         Dim strExecName As String
         Dim intPass As Integer = 0
@@ -1225,15 +1225,15 @@ NEXT2:
             ' The exec string is split at the first space into the file path and one argument
             ' string.
             If intIndex < 0 Then
-                strExecArg = strExecFile
+                strExecPath = strExecFile
             Else                                    'パラメータ　あり　文字列分離
-                strExecArg = strExecFile.Substring(0, intIndex) '実行ファイル名取り出し
+                strExecPath = strExecFile.Substring(0, intIndex) '実行ファイル名取り出し
                 strIF = strExecFile.Substring(intIndex + 1, strExecFile.Length - intIndex - 1)      'パラメーター取り出し
             End If
 
             '実行中処理Menuファイル用　ワーク領域セット（別プロセス起動の場合、元に戻す処理は行わない)
 
-            If My.Computer.FileSystem.FileExists(strExecArg) Then
+            If My.Computer.FileSystem.FileExists(strExecPath) Then
                 Dim asm As System.Reflection.Assembly
                 Dim objType As System.Type = Nothing
                 Dim strForm As String
@@ -1242,7 +1242,7 @@ NEXT2:
                 Try
                     ' Only a .NET assembly loads. Anything else throws, and only the quick-start
                     ' list or CheckConstructor can still set a form type.
-                    asm = System.Reflection.Assembly.LoadFrom(strExecArg)
+                    asm = System.Reflection.Assembly.LoadFrom(strExecPath)
                     ' The form type is named after the assembly: assembly X must contain type
                     ' X.frmX.
                     strForm = asm.GetName.Name & ".frm" & asm.GetName.Name
@@ -1252,7 +1252,7 @@ NEXT2:
                 End Try
 
                 ' Quick-start entries are opened as forms with the parameterless constructor.
-                If 0 <= mQuickStartList.IndexOf(strExecArg.ToUpper) Then
+                If 0 <= mQuickStartList.IndexOf(strExecPath.ToUpper) Then
                     intContType = 99
                 Else
                     intContType = CheckConstructor(objType, strIF)
@@ -1303,7 +1303,7 @@ NEXT2:
                         Me.TopMost = False
                         ' Shell does not wait, so the last-run record is written at launch, not at
                         ' exit.
-                        Shell(Trim(strExecArg & " " & strIF), AppWinStyle.NormalFocus, False)
+                        Shell(Trim(strExecPath & " " & strIF), AppWinStyle.NormalFocus, False)
                         ExecMenuFileWrite(strExecName, strExecFile, "正常実行")
                     Else
 
@@ -1317,7 +1317,7 @@ NEXT2:
 
                         ' Everything after the first token is rejoined with single spaces. This
                         ' reproduces the argument string, less the "/EXE" that CheckConstructor took out.
-                        strwk = Split(Trim(strExecArg & " " & strIF), " ")      '実行ファイル設定メモリー分離
+                        strwk = Split(Trim(strExecPath & " " & strIF), " ")      '実行ファイル設定メモリー分離
                         If strwk.Length > 1 Then      '画面展開方法(引数)　取り出し
                             cl.StartInfo.Arguments = strwk(1)
                             For I = 2 To strwk.Length - 1
@@ -1451,12 +1451,12 @@ NEXT2:
     'ログファイルの削除
     Private Sub DeleteOldLogFile()
         Dim fi As System.IO.FileInfo
-        Dim intAdd As Integer
+        Dim intBeforeDate As Integer
         Dim strF As String
         Dim dtmBefore As Date = Today.AddYears(-1)
 
         ' The cutoff is one year back from today as a yyyyMMdd number.
-        intAdd = dtmBefore.ToString("yyyyMMdd")
+        intBeforeDate = dtmBefore.ToString("yyyyMMdd")
 
         For Each strF In My.Computer.FileSystem.GetFiles(gstrIniLOG_PATH, FileIO.SearchOption.SearchTopLevelOnly, "*_MATE.LOG")
 
@@ -1464,7 +1464,7 @@ NEXT2:
             ' Only names starting with 8 digits are judged. Other files matching the pattern are
             ' left alone.
             If fi.Name.Length > 8 AndAlso IsNumeric(fi.Name.Substring(0, 8)) Then
-                If CInt(fi.Name.Substring(0, 8)) < intAdd Then
+                If CInt(fi.Name.Substring(0, 8)) < intBeforeDate Then
                     My.Computer.FileSystem.DeleteFile(strF)
                 End If
             End If
