@@ -104,9 +104,14 @@ Public Class RunTests
         End Using
     End Sub
 
-    ''' <summary>The running X.exe that item 3 (X.exe /EXE) started: the menu hands it no argument.</summary>
-    Private Shared Function ChildProcess() As Process
-        Return Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").EndsWith("X.exe" & vbNullChar))
+    ''' <summary>The running X.exe that item 3 (X.exe /EXE) started, once it shows: the menu hands it no argument.</summary>
+    Private Shared Function ChildProcess(ByVal run As MenuRun) As Process
+        Dim child As Process = Nothing
+        Assert.True(run.PumpUntil(Function()
+                                      child = Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").EndsWith("X.exe" & vbNullChar))
+                                      Return child IsNot Nothing
+                                  End Function))
+        Return child
     End Function
 
     <Fact>
@@ -115,12 +120,7 @@ Public Class RunTests
             run.Start()
             run.Click("btnItem03")
             Assert.False(run.Menu.Enabled)
-            Dim child As Process = Nothing
-            Assert.True(run.PumpUntil(Function()
-                                          child = ChildProcess()
-                                          Return child IsNot Nothing
-                                      End Function))
-            child.Kill()
+            ChildProcess(run).Kill()
             Assert.True(run.PumpUntil(Function() run.Menu.Enabled))
             Assert.Equal("商品マスター　メンテナンス", run.LastRun.Element("XmlExecMenu").Value)
             Assert.Empty(run.Dialogs)
@@ -135,6 +135,11 @@ Public Class RunTests
             run.Click("btnItem04")
             Assert.True(run.Menu.Enabled)
             Assert.Equal("日次更新処理", run.LastRun.Element("XmlExecMenu").Value)
+            ' Item 3 names X.exe without a folder: it is found in the menu's own folder.
+            run.Click("btnItem03")
+            ChildProcess(run).Kill()
+            Assert.True(run.Menu.Enabled)
+            Assert.Equal("商品マスター　メンテナンス", run.LastRun.Element("XmlExecMenu").Value)
         End Using
     End Sub
 
