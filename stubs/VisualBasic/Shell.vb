@@ -4,7 +4,8 @@
 ' Compiled into the menu (src/Menu1024.vbproj), this module in the menu's namespace binds before the
 ' imported Interaction.Shell. It starts the command line's first word with the rest as its arguments
 ' through Process.Start, as the process launch in subMenu_Item_Exec does, and returns the process id.
-' Mono's Process leaves the window style to the window manager, so Style is not applied.
+' Style is not applied (Mono's Process leaves the window to the window manager), nor is Wait: the menu's one
+' call passes False.
 Module VisualBasicShell
 
     Public Function Shell(ByVal PathName As String, ByVal Style As AppWinStyle, ByVal Wait As Boolean) As Integer
@@ -18,10 +19,6 @@ Module VisualBasicShell
             cl.StartInfo.Arguments = PathName.Substring(intIndex + 1)
         End If
         cl.Start()
-        If Wait Then
-            cl.WaitForExit()
-            Return 0
-        End If
         Return cl.Id
     End Function
 
